@@ -130,14 +130,17 @@ Public Class SqlServerStandIn
             Dim type As Byte = message(position)
             Dim value As Object = DBNull.Value
             If type = &H26 Then
+                ' INTN: maximum length, length (0 = NULL), Int32
                 Dim length As Byte = message(position + 2)
                 If length = 4 Then value = BitConverter.ToInt32(message, position + 3)
                 position = position + 3 + length
             ElseIf BitConverter.ToUInt16(message, position + 1) <> &HFFFF Then
+                ' NVARCHAR: maximum length, collation, length in bytes (0xFFFF = NULL), UTF-16LE
                 Dim length As UShort = BitConverter.ToUInt16(message, position + 8)
                 If length <> &HFFFF Then value = Encoding.Unicode.GetString(message, position + 10, length) Else length = 0
                 position = position + 10 + length
             Else
+                ' NVARCHAR(MAX): total length (-1 = NULL), then chunks ending with a zero length
                 position = position + 16
                 Dim text As New MemoryStream()
                 If BitConverter.ToInt64(message, position - 8) <> -1 Then
