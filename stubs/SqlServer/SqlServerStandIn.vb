@@ -144,9 +144,11 @@ Public Class SqlServerStandIn
                 position = position + 16
                 Dim text As New MemoryStream()
                 If BitConverter.ToInt64(message, position - 8) <> -1 Then
-                    Do While BitConverter.ToInt32(message, position) > 0
-                        text.Write(message, position + 4, BitConverter.ToInt32(message, position))
-                        position = position + 4 + BitConverter.ToInt32(message, position)
+                    Dim chunk As Integer = BitConverter.ToInt32(message, position)
+                    Do While chunk > 0
+                        text.Write(message, position + 4, chunk)
+                        position = position + 4 + chunk
+                        chunk = BitConverter.ToInt32(message, position)
                     Loop
                     value = Encoding.Unicode.GetString(text.ToArray)
                     position = position + 4
@@ -247,7 +249,8 @@ Public Class SqlServerStandIn
         Dim quoted As Boolean = false
         For i As Integer = 0 To sql.Length
             If i = sql.Length OrElse (sql(i) = ";"c AndAlso Not quoted) Then
-                If sql.Substring(start, i - start).Trim <> "" Then statements.Add(sql.Substring(start, i - start).Trim)
+                Dim statement As String = sql.Substring(start, i - start).Trim
+                If statement <> "" Then statements.Add(statement)
                 start = i + 1
             ElseIf sql(i) = "'"c Then
                 quoted = Not quoted
