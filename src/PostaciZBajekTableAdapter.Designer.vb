@@ -65,7 +65,7 @@ Public Class PostaciZBajekTableAdapter
             Dim i As Integer = 0
             Do While (i < Me.CommandCollection.Length)
                 If (Not (Me.CommandCollection(i)) Is Nothing) Then
-                    CType(Me.CommandCollection(i),Global.System.Data.SqlClient.SqlCommand).Connection = value
+                    Me.CommandCollection(i).Connection = value
                 End If
                 i = (i + 1)
             Loop
@@ -250,10 +250,10 @@ Public Class PostaciZBajekTableAdapter
         If (Original_Postać Is Nothing) Then
             Throw New Global.System.ArgumentNullException("Original_Postać")
         Else
-            Me.Adapter.DeleteCommand.Parameters(0).Value = CType(Original_Postać,String)
+            Me.Adapter.DeleteCommand.Parameters(0).Value = Original_Postać
         End If
-        Me.Adapter.DeleteCommand.Parameters(1).Value = CType(Original_Płeć,Integer)
-        Me.Adapter.DeleteCommand.Parameters(2).Value = CType(Original_NumerTelefonu,Integer)
+        Me.Adapter.DeleteCommand.Parameters(1).Value = Original_Płeć
+        Me.Adapter.DeleteCommand.Parameters(2).Value = Original_NumerTelefonu
         Dim previousConnectionState As Global.System.Data.ConnectionState = Me.Adapter.DeleteCommand.Connection.State
         If ((Me.Adapter.DeleteCommand.Connection.State And Global.System.Data.ConnectionState.Open)  _
                     <> Global.System.Data.ConnectionState.Open) Then
@@ -277,20 +277,20 @@ Public Class PostaciZBajekTableAdapter
         If (Postać Is Nothing) Then
             Throw New Global.System.ArgumentNullException("Postać")
         Else
-            Me.Adapter.InsertCommand.Parameters(0).Value = CType(Postać,String)
+            Me.Adapter.InsertCommand.Parameters(0).Value = Postać
         End If
         If (Bajka Is Nothing) Then
             Throw New Global.System.ArgumentNullException("Bajka")
         Else
-            Me.Adapter.InsertCommand.Parameters(1).Value = CType(Bajka,String)
+            Me.Adapter.InsertCommand.Parameters(1).Value = Bajka
         End If
-        Me.Adapter.InsertCommand.Parameters(2).Value = CType(Płeć,Integer)
+        Me.Adapter.InsertCommand.Parameters(2).Value = Płeć
         If (Przeciwnik Is Nothing) Then
             Throw New Global.System.ArgumentNullException("Przeciwnik")
         Else
-            Me.Adapter.InsertCommand.Parameters(3).Value = CType(Przeciwnik,String)
+            Me.Adapter.InsertCommand.Parameters(3).Value = Przeciwnik
         End If
-        Me.Adapter.InsertCommand.Parameters(4).Value = CType(NumerTelefonu,Integer)
+        Me.Adapter.InsertCommand.Parameters(4).Value = NumerTelefonu
         Dim previousConnectionState As Global.System.Data.ConnectionState = Me.Adapter.InsertCommand.Connection.State
         If ((Me.Adapter.InsertCommand.Connection.State And Global.System.Data.ConnectionState.Open)  _
                     <> Global.System.Data.ConnectionState.Open) Then
@@ -314,27 +314,27 @@ Public Class PostaciZBajekTableAdapter
         If (Postać Is Nothing) Then
             Throw New Global.System.ArgumentNullException("Postać")
         Else
-            Me.Adapter.UpdateCommand.Parameters(0).Value = CType(Postać,String)
+            Me.Adapter.UpdateCommand.Parameters(0).Value = Postać
         End If
         If (Bajka Is Nothing) Then
             Throw New Global.System.ArgumentNullException("Bajka")
         Else
-            Me.Adapter.UpdateCommand.Parameters(1).Value = CType(Bajka,String)
+            Me.Adapter.UpdateCommand.Parameters(1).Value = Bajka
         End If
-        Me.Adapter.UpdateCommand.Parameters(2).Value = CType(Płeć,Integer)
+        Me.Adapter.UpdateCommand.Parameters(2).Value = Płeć
         If (Przeciwnik Is Nothing) Then
             Throw New Global.System.ArgumentNullException("Przeciwnik")
         Else
-            Me.Adapter.UpdateCommand.Parameters(3).Value = CType(Przeciwnik,String)
+            Me.Adapter.UpdateCommand.Parameters(3).Value = Przeciwnik
         End If
-        Me.Adapter.UpdateCommand.Parameters(4).Value = CType(NumerTelefonu,Integer)
+        Me.Adapter.UpdateCommand.Parameters(4).Value = NumerTelefonu
         If (Original_Postać Is Nothing) Then
             Throw New Global.System.ArgumentNullException("Original_Postać")
         Else
-            Me.Adapter.UpdateCommand.Parameters(5).Value = CType(Original_Postać,String)
+            Me.Adapter.UpdateCommand.Parameters(5).Value = Original_Postać
         End If
-        Me.Adapter.UpdateCommand.Parameters(6).Value = CType(Original_Płeć,Integer)
-        Me.Adapter.UpdateCommand.Parameters(7).Value = CType(Original_NumerTelefonu,Integer)
+        Me.Adapter.UpdateCommand.Parameters(6).Value = Original_Płeć
+        Me.Adapter.UpdateCommand.Parameters(7).Value = Original_NumerTelefonu
         Dim previousConnectionState As Global.System.Data.ConnectionState = Me.Adapter.UpdateCommand.Connection.State
         If ((Me.Adapter.UpdateCommand.Connection.State And Global.System.Data.ConnectionState.Open)  _
                     <> Global.System.Data.ConnectionState.Open) Then
