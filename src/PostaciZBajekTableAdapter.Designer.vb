@@ -199,8 +199,7 @@ Public Class PostaciZBajekTableAdapter
         If (Me.ClearBeforeFill = true) Then
             dataTable.Clear
         End If
-        Dim returnValue As Integer = Me.Adapter.Fill(dataTable)
-        Return returnValue
+        Return Me.Adapter.Fill(dataTable)
     End Function
     
     <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
@@ -260,8 +259,7 @@ Public Class PostaciZBajekTableAdapter
             Me.Adapter.DeleteCommand.Connection.Open
         End If
         Try 
-            Dim returnValue As Integer = Me.Adapter.DeleteCommand.ExecuteNonQuery
-            Return returnValue
+            Return Me.Adapter.DeleteCommand.ExecuteNonQuery
         Finally
             If (previousConnectionState = Global.System.Data.ConnectionState.Closed) Then
                 Me.Adapter.DeleteCommand.Connection.Close
@@ -297,8 +295,7 @@ Public Class PostaciZBajekTableAdapter
             Me.Adapter.InsertCommand.Connection.Open
         End If
         Try 
-            Dim returnValue As Integer = Me.Adapter.InsertCommand.ExecuteNonQuery
-            Return returnValue
+            Return Me.Adapter.InsertCommand.ExecuteNonQuery
         Finally
             If (previousConnectionState = Global.System.Data.ConnectionState.Closed) Then
                 Me.Adapter.InsertCommand.Connection.Close
@@ -341,8 +338,7 @@ Public Class PostaciZBajekTableAdapter
             Me.Adapter.UpdateCommand.Connection.Open
         End If
         Try 
-            Dim returnValue As Integer = Me.Adapter.UpdateCommand.ExecuteNonQuery
-            Return returnValue
+            Return Me.Adapter.UpdateCommand.ExecuteNonQuery
         Finally
             If (previousConnectionState = Global.System.Data.ConnectionState.Closed) Then
                 Me.Adapter.UpdateCommand.Connection.Close
